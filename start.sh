@@ -46,7 +46,7 @@ fastcgi-mono-server4 --applications=/:"$site" --socket=tcp:127.0.0.1:9000 --prin
 pids+=($!)
 nginx -p "$site/" -c "$root/host/nginx.conf" -g 'daemon off;' &
 pids+=($!)
-for _ in $(seq 60); do
+for _ in $(seq 120); do
     curl -sf -o /dev/null "$address" && break
     sleep 1
 done
