@@ -26,11 +26,16 @@ Public Class ERDataBLLTests
         End Using
     End Function
 
+    ''' <summary>Saves the notes of a new visit (called from ER) and gives the serial of their record.</summary>
+    Private Function SaveFirst(soap As ERSOAPDTO) As Integer
+        Assert.True(_bll.Save(soap, Consult(soap.VisitSlno), "ER"))
+        Return CInt(_bll.GetERData(soap.VisitSlno, "P1", "D1", 0).Rows(0)("ERN_ERSLNO"))
+    End Function
+
     <Fact>
     Public Sub SecondSaveUpdatesTheRecordAndReplacesItsVitals()
         Dim visit As String = NewVisit()
-        Assert.True(_bll.Save(Notes(visit, "cough", "Y", {"TEMPERATURE", "39", "38.5"}, {"SPO2", "95", "96"}), Consult(visit), "ER"))
-        Dim first As Integer = CInt(_bll.GetERData(visit, "P1", "D1", 0).Rows(0)("ERN_ERSLNO"))
+        Dim first As Integer = SaveFirst(Notes(visit, "cough", "Y", {"TEMPERATURE", "39", "38.5"}, {"SPO2", "95", "96"}))
 
         Assert.True(_bll.Save(Notes(visit, "cough and fever", "Y", {"WEIGHT", " ", "70"}), Consult(visit), "OP"))
 
@@ -45,8 +50,7 @@ Public Class ERDataBLLTests
     <Fact>
     Public Sub SaveWithAVitalThatIsNotANumberWritesNothing()
         Dim visit As String = NewVisit()
-        Assert.True(_bll.Save(Notes(visit, "headache", "Y", {"PAIN SCORE", "6", ""}), Consult(visit), "ER"))
-        Dim erSlNo As Integer = CInt(_bll.GetERData(visit, "P1", "D1", 0).Rows(0)("ERN_ERSLNO"))
+        Dim erSlNo As Integer = SaveFirst(Notes(visit, "headache", "Y", {"PAIN SCORE", "6", ""}))
 
         Assert.False(_bll.Save(Notes(visit, "migraine", "Y", {"PAIN SCORE", "8", "severe"}), Consult(visit), "OP"))
 
@@ -58,8 +62,7 @@ Public Class ERDataBLLTests
     <Fact>
     Public Sub GetERDataFindsOnlyTheRecordAskedFor()
         Dim visit As String = NewVisit()
-        Assert.True(_bll.Save(Notes(visit, "rash", "N"), Consult(visit), "ER"))
-        Dim erSlNo As Integer = CInt(_bll.GetERData(visit, "P1", "D1", 0).Rows(0)("ERN_ERSLNO"))
+        Dim erSlNo As Integer = SaveFirst(Notes(visit, "rash", "N"))
 
         Assert.Equal(0, _bll.GetERData(NewVisit(), "P1", "D1", 0).Rows.Count)
         Assert.Equal(0, _bll.GetERData(visit, "P1", "D2", 0).Rows.Count)
