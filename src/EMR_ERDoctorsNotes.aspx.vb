@@ -338,6 +338,7 @@ Public Class EMR_ERDoctorsNotes
             End If
 
         Catch ex As Exception
+            Me.RunScript("ShowError('Info','Failed to save.');")
             _genFun.AddToLogFile("Method : " & _
                                                System.Reflection.MethodBase.GetCurrentMethod().Name & _
                                                " , Exception: " & ex.Message() & _
