@@ -223,28 +223,15 @@ Public Class EMR_ERDoctorsNotes
         Dim _ERSOAPDTO As New ERSOAPDTO
         Dim _ERDataBLL As New ERDataBLL
         Dim _OpConsultDto As OpConsultDto
-        Dim strComplaint As String = txtComplaint.Value
         Dim _ERAllergySymptomsDTO As ERAllergySymptomsDTO
-        Dim strPresent As String = txtPresent.Value
-        Dim strHistory As String = txtHistory.Value
-        _ERAllergySymptomsDTO = New ERAllergySymptomsDTO
         _OpConsultDto = New OpConsultDto
 
         Try
-            Dim strSysEx As String = txtSystemic.Value
-            Dim strLocal As String = txtLocal.Value
-            Dim strImpression As String = txtImpression.Value
-            Dim strTreatment As String = txtTreatment.Value
-            Dim strPlan As String = txtPlan.Value
-            Dim strConsultation As String = txtConsultations.Value
-            Dim strReason As String = txtReason.Value
-            Dim strProgress As String = txtProgressNotes.Value
-
             With _ERSOAPDTO
                 .VisitSlno = Request("visitno")
                 .PtNo = Request("Pt_No")
                 .DoCode = Request("Docode")
-                .Complaint = strComplaint
+                .Complaint = txtComplaint.Value
                 .PresentIll = txtPresent.Value
                 .PastHistory = txtHistory.Value
 
