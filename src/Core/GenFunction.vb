@@ -30,11 +30,11 @@ Namespace Cylaza.Mediware.CAS.Core
         ''' Appends one entry to ErrorLog.txt in the folder named by the LogFolder setting (relative
         ''' to the application's folder), creating the folder.
         ''' </summary>
-        Public Sub AddToLogFile(message As String, ex As Exception, s1 As String, s2 As String)
+        Public Sub AddToLogFile(message As String, ex As Exception, visitNo As String, callFrom As String)
             Dim folder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings("LogFolder"))
             Directory.CreateDirectory(folder)
             File.AppendAllText(Path.Combine(folder, "ErrorLog.txt"),
-                               $"{Date.Now:yyyy-MM-dd HH:mm:ss} {message}{vbCrLf}{ex}{vbCrLf}{s1} {s2}{vbCrLf}{vbCrLf}")
+                               $"{Date.Now:yyyy-MM-dd HH:mm:ss} {message}{vbCrLf}{ex}{vbCrLf}{visitNo} {callFrom}{vbCrLf}{vbCrLf}")
         End Sub
 
     End Class
