@@ -212,8 +212,8 @@ Namespace ASP
         End Function
 
         ''' <summary>
-        ''' Starts as "N" on every fresh render. The page scripts and the code-behind read and
-        ''' change it through hidDischargePrepared.
+        ''' Starts as "N" on every fresh render. Neither the page script nor the code-behind reads or
+        ''' changes it.
         ''' </summary>
         <DebuggerNonUserCode>
         Private Function __BuildControlhidDischargePrepared() As HtmlInputHidden
@@ -974,7 +974,7 @@ Namespace ASP
 
         ''' <summary>
         ''' The Save button's Alt+S shortcut is handled by page script, which calls btnOK or onSave
-        ''' depending on SessionValue. The click does not go through this control.
+        ''' depending on SessionValue. onSave clicks this button, so Save posts back through it.
         ''' </summary>
         <DebuggerNonUserCode>
         Private Function __BuildControlbtSave() As Button
@@ -1006,7 +1006,7 @@ Namespace ASP
         End Function
 
         ''' <summary>
-        ''' Starts empty on every fresh render. Page scripts and the code-behind fill it.
+        ''' Starts empty on every fresh render. Neither the page script nor the code-behind fills it.
         ''' </summary>
         <DebuggerNonUserCode>
         Private Function __BuildControlhidERNSLno() As HtmlInputHidden
